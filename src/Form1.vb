@@ -53,11 +53,11 @@ Public Class Form1
                     Next
                 Next
                 If RadioButton_RB.Checked Then
-                    strNewFileName = strFolder + "\" + strFileName + "_rb" + strExt
+                    strNewFileName = strFolder + Path.DirectorySeparatorChar + strFileName + "_rb" + strExt
                 ElseIf RadioButton_RG.Checked Then
-                    strNewFileName = strFolder + "\" + strFileName + "_rg" + strExt
+                    strNewFileName = strFolder + Path.DirectorySeparatorChar + strFileName + "_rg" + strExt
                 Else
-                    strNewFileName = strFolder + "\" + strFileName + "_bg" + strExt
+                    strNewFileName = strFolder + Path.DirectorySeparatorChar + strFileName + "_bg" + strExt
                 End If
                 imgDist.Save(strNewFileName, Ext2ImageFormat(strExt))
                 MsgBox(strNewFileName + "に保存しました。", MsgBoxStyle.OkOnly, Me.Text)
