@@ -16,8 +16,8 @@ Public Class Form1
         LabelStatus.Text = "処理中..."
         Dim sFile As String
         Dim sFiles() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
-        Dim imgSrc As Bitmap
-        Dim imgDist As Bitmap
+        Dim imgSrc As Bitmap = Nothing
+        Dim imgDist As Bitmap = Nothing
         Dim col As Color
         Dim nX As Integer
         Dim nY As Integer
@@ -61,19 +61,20 @@ Public Class Form1
                 End If
                 imgDist.Save(strNewFileName, Ext2ImageFormat(strExt))
                 MsgBox(strNewFileName + "に保存しました。", MsgBoxStyle.OkOnly, Me.Text)
-                imgDist.Dispose()
-                imgSrc.Dispose()
             Catch ex As Exception
                 MsgBox(ex.ToString + vbCrLf + vbCrLf + _
                        "処理中のファイル名：" + sFile, MsgBoxStyle.Critical, "エラー")
+            Finally
+                If imgDist IsNot Nothing Then imgDist.Dispose()
+                If imgSrc IsNot Nothing Then imgSrc.Dispose()
             End Try
         Next
         LabelStatus.Text = "ここに画像ファイルをドロップ"
     End Sub
 
     Private Sub ListBox1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter
-        ' Without a non-None effect here, the form never raises DragDrop.
-        e.Effect = DragDropEffects.All
+        ' Without a non-None effect here, the form never raises DragDrop; only files are accepted.
+        e.Effect = If(e.Data.GetDataPresent(DataFormats.FileDrop), DragDropEffects.All, DragDropEffects.None)
     End Sub
 
     Private Function Ext2ImageFormat(ByVal strExt As String) As ImageFormat

@@ -8,8 +8,8 @@ Public Class DropTests
     Private Class DropForm
         Inherits Form1
 
-        Public Function Enter(ByVal paths() As String) As DragEventArgs
-            Dim e As New DragEventArgs(New DataObject(DataFormats.FileDrop, paths), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+        Public Function Enter(ByVal format As String, ByVal data As Object) As DragEventArgs
+            Dim e As New DragEventArgs(New DataObject(format, data), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
             OnDragEnter(e)
             Return e
         End Function
@@ -17,7 +17,7 @@ Public Class DropTests
         ' Clicks the radio button named radio, drops paths and returns the captions of the boxes shown.
         Public Function Drop(ByVal radio As String, ParamArray paths() As String) As List(Of String)
             CType(Controls(radio), RadioButton).PerformClick()
-            Return Program.Boxes(Sub() OnDragDrop(Enter(paths)))
+            Return Program.Boxes(Sub() OnDragDrop(Enter(DataFormats.FileDrop, paths)))
         End Function
     End Class
 
@@ -88,8 +88,9 @@ Public Class DropTests
     End Sub
 
     <Fact>
-    Public Sub DragEnterAcceptsTheDrop()
-        Assert.NotEqual(DragDropEffects.None, form.Enter({Path.Combine(folder, "a.png")}).Effect)
+    Public Sub DragEnterAcceptsFilesOnly()
+        Assert.NotEqual(DragDropEffects.None, form.Enter(DataFormats.FileDrop, {Path.Combine(folder, "a.png")}).Effect)
+        Assert.Equal(DragDropEffects.None, form.Enter(DataFormats.Text, "a.png").Effect)
     End Sub
 
 End Class
