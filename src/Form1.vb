@@ -72,7 +72,7 @@ Public Class Form1
         LabelStatus.Text = "ここに画像ファイルをドロップ"
     End Sub
 
-    Private Sub ListBox1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter
+    Private Sub Form1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter
         ' Without a non-None effect here, the form never raises DragDrop; only files are accepted.
         e.Effect = If(e.Data.GetDataPresent(DataFormats.FileDrop), DragDropEffects.All, DragDropEffects.None)
     End Sub
