@@ -8,7 +8,7 @@ Public Class DropTests
     Private Class DropForm
         Inherits Form1
 
-        Public Function Enter(ByVal format As String, ByVal data As Object) As DragEventArgs
+        Public Shadows Function Enter(ByVal format As String, ByVal data As Object) As DragEventArgs
             Dim e As New DragEventArgs(New DataObject(format, data), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
             OnDragEnter(e)
             Return e
